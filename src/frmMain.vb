@@ -36,7 +36,7 @@ Public Class frmMain
         End If
 
         'Grab the filename from path
-        sa(0) = txtFileToAdd.Text.Split("\")(txtFileToAdd.Text.Split("\").GetUpperBound(0))
+        sa(0) = System.IO.Path.GetFileName(txtFileToAdd.Text)
 
         'The path to the file
         sa(1) = txtFileToAdd.Text
@@ -272,7 +272,7 @@ Public Class frmMain
         End If
 
         'Grab the filename from path
-        sa(0) = FileName.Split("\")(FileName.Split("\").GetUpperBound(0))
+        sa(0) = System.IO.Path.GetFileName(FileName)
 
         'The path to the file
         sa(1) = FileName
