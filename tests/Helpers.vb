@@ -53,6 +53,7 @@ Friend Module Helpers
 
     ''' <summary>
     ''' Runs Act; each modal dialog that it opens is handed once to Answer, which must close it.
+    ''' Answer runs outside the timer's Tick, so that the timer also sees a dialog that it opens.
     ''' </summary>
     Friend Sub WhenModal(ByVal Answer As Action(Of Form), ByVal Act As Action)
         Dim answered As New List(Of Form)
@@ -61,7 +62,7 @@ Friend Module Helpers
                                       For Each f As Form In Application.OpenForms
                                           If f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f) Then
                                               answered.Add(f)
-                                              Answer(f)
+                                              f.BeginInvoke(Answer, f)
                                               Exit For
                                           End If
                                       Next
