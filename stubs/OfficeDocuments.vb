@@ -17,22 +17,20 @@ Public Module OfficeAutomation
             Case ".xls"
                 Return New ExcelWorkbook(PathName)
             Case ".ppt"
-                Return New PowerPointPresentation(PathName)
+                Return New OfficeDocument(PathName)
         End Select
         Throw New Exception("Cannot create ActiveX component.")
     End Function
 End Module
 
-Public Class WordDocument
+''' <summary>
+''' A document that prints whole: a PowerPoint presentation, and what a Word document builds on.
+''' </summary>
+Public Class OfficeDocument
     Private ReadOnly sFileName As String
 
     Friend Sub New(ByVal FileName As String)
         sFileName = FileName
-    End Sub
-
-    Public ReadOnly Property Parent As WordApplication = New WordApplication()
-
-    Public Sub Activate()
     End Sub
 
     Public Sub PrintOut()
@@ -40,6 +38,19 @@ Public Class WordDocument
     End Sub
 
     Public Sub Close()
+    End Sub
+End Class
+
+Public Class WordDocument
+    Inherits OfficeDocument
+
+    Friend Sub New(ByVal FileName As String)
+        MyBase.New(FileName)
+    End Sub
+
+    Public ReadOnly Property Parent As New WordApplication()
+
+    Public Sub Activate()
     End Sub
 End Class
 
@@ -84,20 +95,5 @@ Public Class ExcelWorksheet
 
     Public Sub PrintOut()
         Console.WriteLine("Printed {0} sheet {1}", sFileName, sName)
-    End Sub
-End Class
-
-Public Class PowerPointPresentation
-    Private ReadOnly sFileName As String
-
-    Friend Sub New(ByVal FileName As String)
-        sFileName = FileName
-    End Sub
-
-    Public Sub PrintOut()
-        Console.WriteLine("Printed {0}", sFileName)
-    End Sub
-
-    Public Sub Close()
     End Sub
 End Class
