@@ -1,4 +1,3 @@
-Imports System.Collections.Generic
 Imports UglyToad.PdfPig.Content
 Imports UglyToad.PdfPig.Writer
 
