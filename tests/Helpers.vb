@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' What the tests share: files in a new folder, the program's list, what the printer stand-ins
-''' write, and the modal dialogs that a user would answer.
+''' write, and the forms and modal dialogs that a user would answer.
 ''' </summary>
 Friend Module Helpers
 
@@ -51,15 +51,15 @@ Friend Module Helpers
     End Function
 
     ''' <summary>
-    ''' Runs Act; each modal dialog that it opens is handed once to Answer, which must close it.
-    ''' Answer runs outside the timer's Tick, so that the timer also sees a dialog that it opens.
+    ''' Runs Act; each form that Which picks is handed once to Answer when it shows. Answer runs
+    ''' outside the timer's Tick, so that the timer also sees a dialog that it opens.
     ''' </summary>
-    Friend Sub WhenModal(ByVal Answer As Action(Of Form), ByVal Act As Action)
+    Friend Sub WhenShown(ByVal Which As Func(Of Form, Boolean), ByVal Answer As Action(Of Form), ByVal Act As Action)
         Dim answered As New List(Of Form)
         Using poll As New Timer With {.Interval = 50}
             AddHandler poll.Tick, Sub()
                                       For Each f As Form In Application.OpenForms
-                                          If f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f) Then
+                                          If Which(f) AndAlso f.Visible AndAlso Not answered.Contains(f) Then
                                               answered.Add(f)
                                               f.BeginInvoke(Answer, f)
                                               Exit For
@@ -77,7 +77,7 @@ Friend Module Helpers
     ''' </summary>
     Friend Function Answering(ByVal Button As String, ByVal Act As Action) As List(Of String)
         Dim said As New List(Of String)
-        WhenModal(Sub(dialog)
+        WhenShown(Function(f) f.Modal, Sub(dialog)
                       Dim text As FieldInfo = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                       said.Add(If(text Is Nothing, dialog.Text, CStr(text.GetValue(dialog))))
                       Click(dialog, Button)

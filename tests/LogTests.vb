@@ -7,7 +7,7 @@ Public Class LogTests
     Private Shared Sub ViewLog(ByVal WhileOpen As Action(Of frmLogViewer))
         Using frm As New frmMain()
             frm.Show()
-            WhenModal(Sub(dialog)
+            WhenShown(Function(f) f.Modal, Sub(dialog)
                           If TypeOf dialog Is frmLogViewer Then
                               WhileOpen(CType(dialog, frmLogViewer))
                           Else

@@ -7,19 +7,8 @@ Public Class MainFormTests
     ''' returns when the program ends.
     ''' </summary>
     Private Shared Sub RunProgram(ByVal WhileOpen As Action(Of frmMain))
-        Using poll As New Timer With {.Interval = 50}
-            AddHandler poll.Tick, Sub()
-                                      For Each f As Form In Application.OpenForms
-                                          If TypeOf f Is frmMain AndAlso f.Visible Then
-                                              poll.Stop()
-                                              WhileOpen(CType(f, frmMain))
-                                              Exit Sub
-                                          End If
-                                      Next
-                                  End Sub
-            poll.Start()
-            Call New Global.EvvoRa.net.My.MyApplication().Run(New String() {})
-        End Using
+        WhenShown(Function(f) TypeOf f Is frmMain, Sub(f) WhileOpen(CType(f, frmMain)),
+                  Sub() Call New Global.EvvoRa.net.My.MyApplication().Run(New String() {}))
     End Sub
 
     <Fact>
