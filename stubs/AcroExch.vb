@@ -18,7 +18,6 @@ Public Class AcroExchPDDoc
     ''' True when the file opens as a PDF.
     ''' </summary>
     Public Function Open(ByVal FileName As String) As Boolean
-        Close()
         Try
             oDocument = PdfDocument.Open(FileName)
         Catch ex As Exception
