@@ -137,10 +137,15 @@ Public Class frmMain
 
                 ' Every extension other than .pdf comes here, including types added through Add,
                 ' which does not check the extension. PrintOfficeDoc prints only .doc, .rtf, .xls
-                ' and .ppt.
+                ' and .ppt; a file that no program opens fails as a PDF does.
                 Case Else
                     'Assume it's an office doc
-                    PrintOfficeDoc(sFiles)
+                    Try
+                        PrintOfficeDoc(sFiles)
+                    Catch Exp As Exception
+                        MsgBox("Print job failed: " & Exp.ToString())
+                        clsLogData.AddRunRecord(sFiles, "failed")
+                    End Try
 
             End Select
         Next
@@ -151,6 +156,7 @@ Public Class frmMain
     Private Sub PrintOfficeDoc(ByVal FileName As String)
         Dim AcroApp As Object
         Dim DocRef As Object
+        Dim sStatus As String = "sent"
 
         ' Get the document object for the file
         AcroApp = GetObject(FileName)
@@ -212,11 +218,14 @@ Public Class frmMain
             AcroApp.Close()
         Else
             'could add other types of office docs here...
+            ' Nothing was printed: close the document that GetObject opened and log a failure.
+            AcroApp.Close()
+            sStatus = "failed"
         End If
 
 
         ' Office files are logged without a page count, whichever branch ran above.
-        clsLogData.AddRunRecord(FileName, "sent")
+        clsLogData.AddRunRecord(FileName, sStatus)
 
     End Sub
 

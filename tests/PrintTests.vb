@@ -33,16 +33,18 @@ Public Class PrintTests
     End Sub
 
     <Fact>
-    Public Sub APdfThatFailsIsReportedAndLoggedFailed()
-        Dim bad As String = MakeFile(NewFolder(), "bad.pdf")
+    Public Sub AFileThatFailsIsReportedAndLoggedFailedAndTheNextIsPrinted()
+        Dim folder As String = NewFolder()
+        Dim files() As String = {MakeFile(folder, "bad.pdf"), MakeFile(folder, "notes.txt"), MakeFile(folder, "a.doc")}
         clsLogData.InitSharedClass()
         Using frm As New frmMain()
             Dim said As List(Of String) = Nothing
-            Dim printed() As String = Printing(Sub() said = Answering("OK", Sub() frm.DoPrintList({bad})))
-            Assert.Empty(printed)
-            Assert.StartsWith("Print job failed: ", Assert.Single(said))
+            Dim printed() As String = Printing(Sub() said = Answering("OK", Sub() frm.DoPrintList(files)))
+            Assert.Equal({"Printed " & files(2)}, printed)
+            Assert.Equal(2, said.Count)
+            Assert.All(said, Sub(s) Assert.StartsWith("Print job failed: ", s))
         End Using
-        Assert.Equal("failed", Logged()(0)("SuccessType"))
+        Assert.Equal({"failed", "failed", "sent"}, Logged().Cast(Of DataRow).Select(Function(r) CStr(r("SuccessType"))))
         Assert.Equal(DBNull.Value, Logged()(0)("PageCount"))
     End Sub
 
