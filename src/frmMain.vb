@@ -1,7 +1,6 @@
 Public Class frmMain
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
-        'BP-5
         'Open showDialog box
         Dim ret As DialogResult = openFile.ShowDialog()
         If ret = DialogResult.OK Then
@@ -10,8 +9,6 @@ Public Class frmMain
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
-        'BP-6
-
         Dim lsi As ListViewItem
         ' Three elements, 0 to 2, one for each list column: name, path and size.
         Dim sa(2) As String
@@ -51,7 +48,6 @@ Public Class frmMain
         lstFilesToPrint.Items.Add(lsi)
     End Sub
 
-    'BP-7
     Private Sub btnExecute_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExecute.Click
         Dim lvi As ListViewItem
         Dim all As ArrayList
@@ -84,7 +80,7 @@ Public Class frmMain
 
     'Begin Print
     '*************************************************
-    'GetExtension() BP-10
+    'GetExtension()
     '*************************************************
     Private Function GetExtension(ByVal FileName As String)
         Dim fi As System.IO.FileInfo = New System.IO.FileInfo(FileName)
@@ -94,7 +90,6 @@ Public Class frmMain
         Return fi.Extension().ToLower
     End Function
 
-    'BP-8
     Public Sub DoPrintList(ByVal arrFiles() As String)
         Dim sFiles As String
         Dim oAcroApp, oAcroPDDoc1, oAcroAVDoc As Object
@@ -152,7 +147,6 @@ Public Class frmMain
 
     End Sub
 
-    'BP-9
     Private Sub PrintOfficeDoc(ByVal FileName As String)
         Dim AcroApp As Object
         Dim DocRef As Object
