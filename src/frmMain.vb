@@ -148,72 +148,71 @@ Public Class frmMain
     End Sub
 
     Private Sub PrintOfficeDoc(ByVal FileName As String)
-        Dim AcroApp As Object
-        Dim DocRef As Object
+        Dim OfficeDoc As Object
         Dim sStatus As String = "sent"
 
         ' Get the document object for the file
-        AcroApp = GetObject(FileName)
+        OfficeDoc = GetObject(FileName)
 
         Dim fi As New System.IO.FileInfo(FileName)
 
         If fi.Extension().ToLower = ".doc" Then
 
             ' Activate Microsoft Word
-            AcroApp.Activate()
+            OfficeDoc.Activate()
 
             ' Print the Microsoft Word report
-            AcroApp.PrintOut()
+            OfficeDoc.PrintOut()
 
-            ' AcroApp holds the document returned by GetObject, so Parent is the Word application
+            ' OfficeDoc is the document returned by GetObject, so Parent is the Word application
             ' that reports background printing. The document is closed only once this reaches 0,
             ' and DoEvents keeps the form responsive while waiting.
-            While AcroApp.Parent.BackgroundPrintingStatus <> 0 'If AcroApp.PrintOut is called with WD_BACKGROUND_PRINTING_ENABLED
+            While OfficeDoc.Parent.BackgroundPrintingStatus <> 0 'If OfficeDoc.PrintOut is called with WD_BACKGROUND_PRINTING_ENABLED
                 'Loop until background printing complete
                 System.Windows.Forms.Application.DoEvents()
             End While
 
             ' Close the Microsoft Word document
-            AcroApp.Close()
+            OfficeDoc.Close()
         ElseIf fi.Extension().ToLower = ".rtf" Then
             'Handle .rtf files(Rich text files)
             ' Activate Microsoft Word
-            AcroApp.Activate()
+            OfficeDoc.Activate()
 
             ' Print the Microsoft Word report
-            AcroApp.PrintOut()
+            OfficeDoc.PrintOut()
 
-            While AcroApp.Parent.BackgroundPrintingStatus <> 0 'If AcroApp.PrintOut is called with WD_BACKGROUND_PRINTING_ENABLED
+            While OfficeDoc.Parent.BackgroundPrintingStatus <> 0 'If OfficeDoc.PrintOut is called with WD_BACKGROUND_PRINTING_ENABLED
                 'Loop until background printing complete
                 System.Windows.Forms.Application.DoEvents()
             End While
 
             ' Close the Rich text files instance(.rtf)
-            AcroApp.Close()
+            OfficeDoc.Close()
         ElseIf fi.Extension().ToLower = ".xls" Then
             'Handle .xls files
             Dim iCount, i As Integer
 
             'get the number of worksheets in the file
-            iCount = AcroApp.Worksheets.Count
+            iCount = OfficeDoc.Worksheets.Count
 
             'Print all worksheets
             For i = 1 To iCount
                 ' Excel's Worksheets collection starts at 1, hence 1 To iCount rather than 0 To
                 ' iCount - 1.
-                AcroApp.Worksheets(i).PrintOut()
+                OfficeDoc.Worksheets(i).PrintOut()
             Next i
 
             ' Close the Microsoft Excel workbook
-            AcroApp.Close()
+            OfficeDoc.Close()
         ElseIf fi.Extension().ToLower = ".ppt" Then
             'Handle .ppt files(Powerpoint)
-            AcroApp.PrintOut()
-            AcroApp.Close()
+            OfficeDoc.PrintOut()
+            OfficeDoc.Close()
         Else
             'could add other types of office docs here...
             ' Nothing was printed: close the document that GetObject opened and log a failure.
-            AcroApp.Close()
+            OfficeDoc.Close()
             sStatus = "failed"
         End If
 
