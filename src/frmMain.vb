@@ -91,43 +91,43 @@ Public Class frmMain
     End Function
 
     Public Sub DoPrintList(ByVal arrFiles() As String)
-        Dim sFiles As String
-        Dim oAcroApp, oAcroPDDoc1, oAcroAVDoc As Object
+        Dim sFile As String
+        Dim oAcroApp, oAcroPDDoc, oAcroAVDoc As Object
         Dim iPages As Integer
 
         'Loop through the list of files
-        For Each sFiles In arrFiles
+        For Each sFile In arrFiles
             'Check the extension
             'Other office docs such as rtf and ppt are handled too
-            Select Case GetExtension(sFiles)
+            Select Case GetExtension(sFile)
 
                 Case ".pdf"
                     'An acrobat file
 
                     Try
                         oAcroApp = CreateObject("AcroExch.App")
-                        oAcroPDDoc1 = CreateObject("AcroExch.PDDoc")
+                        oAcroPDDoc = CreateObject("AcroExch.PDDoc")
                         oAcroAVDoc = CreateObject("AcroExch.AVDoc")
 
                         'Open the file
-                        oAcroPDDoc1.Open(sFiles)
+                        oAcroPDDoc.Open(sFile)
 
                         'get the number of pages in the file
-                        iPages = oAcroPDDoc1.GetNumPages()
+                        iPages = oAcroPDDoc.GetNumPages()
 
-                        oAcroAVDoc = oAcroPDDoc1.OpenAVDoc(sFiles)
+                        oAcroAVDoc = oAcroPDDoc.OpenAVDoc(sFile)
 
                         ' Acrobat numbers pages from zero, so the last page is iPages - 1; a
                         ' 5-page file prints pages 0 to 4.
                         oAcroAVDoc.PrintPages(0, iPages - 1, 2, True, False)
 
                         oAcroAVDoc.Close(True)
-                        oAcroPDDoc1.Close()
+                        oAcroPDDoc.Close()
 
-                        clsLogData.AddRunRecord(sFiles, "sent", iPages)
+                        clsLogData.AddRunRecord(sFile, "sent", iPages)
                     Catch Exp As Exception
                         MsgBox("Print job failed: " & Exp.ToString())
-                        clsLogData.AddRunRecord(sFiles, "failed")
+                        clsLogData.AddRunRecord(sFile, "failed")
                     End Try
 
                 ' Every extension other than .pdf comes here, including types added through Add,
@@ -136,10 +136,10 @@ Public Class frmMain
                 Case Else
                     'Assume it's an office doc
                     Try
-                        PrintOfficeDoc(sFiles)
+                        PrintOfficeDoc(sFile)
                     Catch Exp As Exception
                         MsgBox("Print job failed: " & Exp.ToString())
-                        clsLogData.AddRunRecord(sFiles, "failed")
+                        clsLogData.AddRunRecord(sFile, "failed")
                     End Try
 
             End Select
