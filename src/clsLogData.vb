@@ -19,17 +19,17 @@ Public Class clsLogData
         dt = RunRecordSet.Tables("RunRecords")
         Dim dr As DataRow
         dr = dt.NewRow()
-        Dim fileSizeX As Int32
+        Dim fileSize As Int32
         'Try to stat the file to get the length.....
         Dim finfo As FileInfo
         finfo = New FileInfo(FileName)
         If finfo.Exists() Then
             ' Stays 0 when the file does not exist. CInt throws OverflowException for files over
             ' 2,147,483,647 bytes.
-            fileSizeX = CInt(finfo.Length())
+            fileSize = CInt(finfo.Length())
         End If
         dr("FileName") = FileName
-        dr("FileSize") = fileSizeX
+        dr("FileSize") = fileSize
         dr("SuccessType") = SuccessType
         dr("TimeStamp") = DateTime.Now
         dt.Rows.Add(dr)
@@ -44,15 +44,15 @@ Public Class clsLogData
         dt = RunRecordSet.Tables("RunRecords")
         Dim dr As DataRow
         dr = dt.NewRow()
-        Dim fileSizeX As Int32
+        Dim fileSize As Int32
         'Try to stat the file to get the length.....
         Dim finfo As FileInfo
         finfo = New FileInfo(FileName)
         If finfo.Exists() Then
-            fileSizeX = CInt(finfo.Length())
+            fileSize = CInt(finfo.Length())
         End If
         dr("FileName") = FileName
-        dr("FileSize") = fileSizeX
+        dr("FileSize") = fileSize
         dr("SuccessType") = SuccessType
         dr("TimeStamp") = DateTime.Now
         dr("PageCount") = PageCount
